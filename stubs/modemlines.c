@@ -19,7 +19,7 @@ int ioctl(int fd, unsigned long request, ...)
     if (!real)
         real = (int (*)(int, unsigned long, ...))dlsym(RTLD_NEXT, "ioctl");
     int result = real(fd, request, arg);
-    if (result == 0 || errno != ENOTTY)
+    if (result != -1 || errno != ENOTTY)
         return result;
     int *bits = arg;
     switch (request) {
