@@ -11,7 +11,11 @@ Public Class Form1
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' The port must be opened first, because SerialPort.Write throws InvalidOperationException
         ' on a closed port.
-        SerialPort1.Write("Hello World")
+        If SerialPort1.IsOpen = False Then
+            MsgBox("COM0 is closed", 48)
+        Else
+            SerialPort1.Write("Hello World")
+        End If
     End Sub
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click

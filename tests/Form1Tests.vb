@@ -37,8 +37,11 @@ Public Class Form1Tests
                 Next
             End Sub
         timer.Start()
-        button.PerformClick()
-        timer.Dispose()
+        Try
+            button.PerformClick()
+        Finally
+            timer.Dispose()
+        End Try
         Return text
     End Function
 
@@ -51,7 +54,8 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub SendStringWritesHelloWorldToTheDevice()
+    Public Sub SendStringWritesHelloWorldToTheDeviceAndWarnsWhenClosed()
+        Assert.Equal("COM0 is closed", Warning(form.Button2))
         form.Button1.PerformClick()
         form.Button2.PerformClick()
         Dim arrived(10) As Char
@@ -66,10 +70,5 @@ Public Class Form1Tests
         Assert.False(form.SerialPort1.IsOpen)
         Assert.Equal("COM0 is already closed", Warning(form.Button3))
         Assert.False(form.SerialPort1.IsOpen)
-    End Sub
-
-    <Fact>
-    Public Sub SendStringOnAClosedPortThrows()
-        Assert.Throws(Of InvalidOperationException)(Sub() form.Button2.PerformClick())
     End Sub
 End Class
