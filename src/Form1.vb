@@ -1,8 +1,7 @@
 Public Class Form1
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If SerialPort1.IsOpen = True Then
-            ' 48 shows the exclamation icon.
-            MsgBox("COM0 is already open", 48)
+            MsgBox("COM0 is already open", MsgBoxStyle.Exclamation)
         Else
             SerialPort1.Open()
         End If
@@ -12,7 +11,7 @@ Public Class Form1
         ' The port must be opened first, because SerialPort.Write throws InvalidOperationException
         ' on a closed port.
         If SerialPort1.IsOpen = False Then
-            MsgBox("COM0 is closed", 48)
+            MsgBox("COM0 is closed", MsgBoxStyle.Exclamation)
         Else
             SerialPort1.Write("Hello World")
         End If
@@ -20,7 +19,7 @@ Public Class Form1
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         If SerialPort1.IsOpen = False Then
-            MsgBox("COM0 is already closed", 48)
+            MsgBox("COM0 is already closed", MsgBoxStyle.Exclamation)
         Else
             SerialPort1.Close()
         End If
